@@ -1,14 +1,6 @@
 ' Each test drives a real Form1 as a user would; the pages come from the stand-ins in stubs/ (stubs/run).
 Public Class Form1Tests
 
-    Private Shared Sub Pump(done As Func(Of Boolean), seconds As Integer)
-        Dim limit = Date.Now.AddSeconds(seconds)
-        Do Until done() OrElse Date.Now > limit
-            Application.DoEvents()
-            Threading.Thread.Sleep(10)
-        Loop
-    End Sub
-
     ' Runs the action, then pumps the message loop until the browser reports a finished load.
     Private Shared Function Loads(form As Form, action As Action) As Boolean
         Dim browser = CType(form.Controls("WebBrowser1"), WebBrowser)
@@ -16,7 +8,11 @@ Public Class Form1Tests
         Dim handler As WebBrowserDocumentCompletedEventHandler = Sub() loaded = True
         AddHandler browser.DocumentCompleted, handler
         action()
-        Pump(Function() loaded, 10)
+        Dim limit = Date.Now.AddSeconds(10)
+        Do Until loaded OrElse Date.Now > limit
+            Application.DoEvents()
+            Threading.Thread.Sleep(10)
+        Loop
         RemoveHandler browser.DocumentCompleted, handler
         Return loaded
     End Function
